@@ -153,6 +153,77 @@ Partial Public Class AddinModule
         End Get
     End Property
 
+    ''' <summary>
+    ''' Keeps the command bar button and the ribbon toggle in step with the active workbook. With no
+    ''' workbook open, both are disabled. Otherwise they show pressed with the lock image when the
+    ''' active sheet is protected, and unpressed with the edit image when it is not. Errors are only
+    ''' logged because this runs from window and workbook events.
+    ''' </summary>
+    Private Sub UpdateButtonStatus()
+        Try
+            If ExcelApp.Workbooks.Count > 0 Then
+                ' Enable the controls
+                BranoBexEditButton.Enabled = True
+                BranoBexRibbonEditButton.Enabled = True
+
+                ' Set the "pressed" status according to the active sheet's protection status
+                If ExcelApp.ActiveSheet.ProtectContents Then
+                    ' Workbook is locked
+                    BranoBexEditButton.State = AddinExpress.MSO.ADXMsoButtonState.adxMsoButtonDown
+                    BranoBexEditButton.Image = 1
+
+                    BranoBexRibbonEditButton.Pressed = True
+                    BranoBexRibbonEditButton.Image = 1
+                Else
+                    ' Workbook is unlocked
+                    BranoBexEditButton.State = AddinExpress.MSO.ADXMsoButtonState.adxMsoButtonUp
+                    BranoBexEditButton.Image = 0
+
+                    BranoBexRibbonEditButton.Pressed = False
+                    BranoBexRibbonEditButton.Image = 0
+                End If
+            Else
+                ' Disable the buttons
+                BranoBexEditButton.Enabled = False
+                BranoBexRibbonEditButton.Enabled = False
+                BranoBexRibbonEditButton.Pressed = False
+            End If
+        Catch ex As Exception
+            My.Application.Log.WriteEntry("Could not update button status")
+            My.Application.Log.WriteException(ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Toggles the active workbook between locked and unlocked: when the active sheet is not
+    ''' protected every worksheet is protected, else every worksheet is unprotected.
+    ''' </summary>
+    Private Sub ProtectOrUnprotect()
+        Try
+            If ExcelApp.Workbooks.Count > 0 Then
+                If Not ExcelApp.ActiveSheet.ProtectContents Then
+                    ' Lock the workbook
+                    For Each sheet As Excel.Worksheet In ExcelApp.ActiveWorkbook.Worksheets
+                        sheet.Protect()
+                    Next
+                Else
+                    ' Unlock the workbook
+                    For Each sheet As Excel.Worksheet In ExcelApp.ActiveWorkbook.Worksheets
+                        sheet.Unprotect()
+                    Next
+                End If
+            Else
+                ' We have no workbooks open, thus nothing to do
+            End If
+        Catch ex As Exception
+            MsgBox("Could not change the editing mode on the current workbook due to an error:" + vbNewLine + ex.Message, MsgBoxStyle.OkOnly, "Error Changing Editing Mode")
+            My.Application.Log.WriteEntry("Could not change protection mode of the active workbook.")
+            My.Application.Log.WriteException(ex)
+        End Try
+        ' Always update the button status, no matter what happened
+        UpdateButtonStatus()
+    End Sub
+
     Private Sub BranoBexEditButon_Click(ByVal sender As Object) Handles BranoBexEditButton.Click
         ' Toggle the Excel workbook's state depeninding on whether or not it's locked or unlocked
         Call ProtectOrUnprotect()
