@@ -206,7 +206,7 @@ Namespace Word
 
         ''' <summary>The text, a paragraph a line, with the fields in the notation that Open reads.</summary>
         Public Overrides Function ToString() As String
-            Return String.Concat(Items).Replace(ChrW(12), "<page break>" & vbCr).Replace(vbCr, Environment.NewLine)
+            Return String.Concat(Items).Replace(ChrW(12), "<page break>" & vbCr).Replace(vbCr, vbLf)
         End Function
     End Class
 
