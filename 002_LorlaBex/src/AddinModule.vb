@@ -38,6 +38,7 @@ Partial Public Class AddinModule
                 BranoBexCheckSpellingButton.Enabled = True
                 BranoBexRibbonCheckSpellingButton.Enabled = True
                 BranoBexRibbonInsertJuratGalleryButton.Enabled = True
+                LorlaBexJuratPopup.Enabled = True
 
                 ' Set the "pressed" status according to the document's protection status
                 If WordApp.ActiveDocument().ProtectionType = Word.WdProtectionType.wdNoProtection Then
@@ -72,6 +73,7 @@ Partial Public Class AddinModule
                 BranoBexRibbonCheckSpellingButton.Enabled = False
 
                 BranoBexRibbonInsertJuratGalleryButton.Enabled = False
+                LorlaBexJuratPopup.Enabled = False
             End If
         Catch ex As Exception
             My.Application.Log.WriteEntry("Could not update button status")

@@ -99,7 +99,7 @@ Public Class WordTests
     Public Sub W7_ButtonsFollowTheActiveDocument()
         Dim office As Session = Session.Word()
         Dim names() As String = {"Edit Document", "Check Spelling", "Insert Jurat"}
-        Dim controls() As Object = names.Select(Function(n) office.Control("ribbon", n)).Concat(names.Take(2).Select(Function(n) office.Control("toolbar", n))).ToArray()
+        Dim controls() As Object = names.Select(Function(n) office.Control("ribbon", n)).Concat(names.Select(Function(n) office.Control("toolbar", n))).ToArray()
         Dim locked As Word.Document = office.Application.Documents.Add()
         locked.Protect(Forms, True)
         Dim other As Word.Document = office.Open("Plain text")
