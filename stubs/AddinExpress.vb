@@ -27,8 +27,7 @@ Namespace AddinExpress.MSO
     End Enum
 
     Public Enum ADXMsoButtonStyle
-        adxMsoButtonAutomatic
-        adxMsoButtonIconAndCaption
+        adxMsoButtonIconAndCaption = 3
     End Enum
 
     Public Enum ADXMsoButtonState
