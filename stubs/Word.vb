@@ -17,6 +17,7 @@ Namespace Word
     Public Enum WdFieldType
         wdFieldRef = 3
         wdFieldFormTextInput = 70
+        wdFieldFormCheckBox = 71
     End Enum
 
     Public Enum WdTextFormFieldType
@@ -120,19 +121,20 @@ Namespace Word
         End Function
 
         ''' <summary>
-        ''' Opens a text file, a paragraph a line, with {FORMTEXT Name: result} for a text form field
-        ''' and {REF Name: shown text} for a cross-reference.
+        ''' Opens a text file, a paragraph a line, with {FORMTEXT Name: result} for a text form field,
+        ''' {FORMCHECKBOX Name: } for a check box form field and {REF Name: shown text} for a cross-reference.
         ''' </summary>
         Public Function Open(ByVal FileName As String) As Document
             Dim doc As New Document(app, Path.GetFileName(FileName))
             For Each line As String In File.ReadAllLines(FileName)
                 Dim at As Integer = 0
-                For Each field As Match In Regex.Matches(line, "\{(FORMTEXT|REF) ([^:}]+): ?([^}]*)\}")
+                For Each field As Match In Regex.Matches(line, "\{(FORMTEXT|FORMCHECKBOX|REF) ([^:}]+): ?([^}]*)\}")
                     doc.Items.Add(line.Substring(at, field.Index - at))
                     If field.Groups(1).Value = "REF" Then
                         doc.Items.Add(New Field(doc, field.Groups(2).Value, field.Groups(3).Value))
                     Else
-                        doc.Items.Add(New FormField With {.Name = field.Groups(2).Value, .Result = field.Groups(3).Value})
+                        Dim type As WdFieldType = If(field.Groups(1).Value = "FORMTEXT", WdFieldType.wdFieldFormTextInput, WdFieldType.wdFieldFormCheckBox)
+                        doc.Items.Add(New FormField With {.Name = field.Groups(2).Value, .Result = field.Groups(3).Value, .Type = type})
                     End If
                     at = field.Index + field.Length
                 Next
@@ -221,18 +223,34 @@ Namespace Word
     End Class
 
     Public Class TextInput
-        Public Property Type As WdTextFormFieldType = WdTextFormFieldType.wdRegularText
+        Private ReadOnly field As FormField
+        Private _Type As WdTextFormFieldType = WdTextFormFieldType.wdRegularText
+
+        Friend Sub New(ByVal field As FormField)
+            Me.field = field
+        End Sub
+
+        ''' <summary>As in Word, only a text form field has a text input type; any other field fails.</summary>
+        Public Property Type As WdTextFormFieldType
+            Get
+                If field.Type <> WdFieldType.wdFieldFormTextInput Then Throw New COMException("The TextInput object is only available for a text form field.")
+                Return _Type
+            End Get
+            Set(ByVal value As WdTextFormFieldType)
+                _Type = value
+            End Set
+        End Property
     End Class
 
     Public Class FormField
         Public Property Name As String
         Public Property Result As String = ""
         Public Property Type As WdFieldType = WdFieldType.wdFieldFormTextInput
-        Public ReadOnly Property TextInput As New TextInput()
+        Public ReadOnly Property TextInput As TextInput = New TextInput(Me)
         Public ReadOnly Property Range As New Range()
 
         Public Overrides Function ToString() As String
-            Return "{FORMTEXT " & Name & ": " & Result & "}"
+            Return If(Type = WdFieldType.wdFieldFormCheckBox, "{FORMCHECKBOX ", "{FORMTEXT ") & Name & ": " & Result & "}"
         End Function
     End Class
 

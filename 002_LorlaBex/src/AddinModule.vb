@@ -119,12 +119,11 @@ Partial Public Class AddinModule
     ''' is protection restored. Does nothing when no document is open.
     ''' </summary>
     Private Sub RunSpellCheck()
+        Dim wasProtected As Boolean
         Try
             ' Run spell-checking on whatever documents are open
             If WordApp.Documents.Count > 0 Then
                 ' Unprotect the document for the duration of the check
-                Dim wasProtected As Boolean
-
                 ' Any protection type counts here. wasProtected remembers it so the document is
                 ' protected again after the check and the field repair.
                 If WordApp.ActiveDocument().ProtectionType <> Word.WdProtectionType.wdNoProtection Then
@@ -144,7 +143,7 @@ Partial Public Class AddinModule
                     ' Only fill-in text inputs of the regular-text kind are changed. Number, date
                     ' and other typed inputs are left alone. Each matching field is set to US
                     ' English before proofing is enabled on it.
-                    If ((doc_field.Type = Word.WdFieldType.wdFieldFormTextInput) And (doc_field.TextInput.Type = Word.WdTextFormFieldType.wdRegularText)) Then
+                    If ((doc_field.Type = Word.WdFieldType.wdFieldFormTextInput) AndAlso (doc_field.TextInput.Type = Word.WdTextFormFieldType.wdRegularText)) Then
                         ' If the form field is a fill-in text box with regular text, turn on spell check for it
                         doc_field.Range.LanguageID = Word.WdLanguageID.wdEnglishUS
                         doc_field.Range.NoProofing = 0
@@ -211,8 +210,10 @@ Partial Public Class AddinModule
 
             End If
         Catch ex As Exception
-            ' Failures are only logged. No message is shown, and the completion message is
-            ' skipped.
+            ' A document that the check unprotected is protected again, and the user is told of
+            ' the failure instead of the completion message.
+            If wasProtected AndAlso WordApp.ActiveDocument.ProtectionType = Word.WdProtectionType.wdNoProtection Then WordApp.ActiveDocument.Protect(Word.WdProtectionType.wdAllowOnlyFormFields, True)
+            MsgBox("Could not check spelling on the current document due to an error:" + vbNewLine + ex.Message, MsgBoxStyle.OkOnly, "Error Checking Spelling")
             My.Application.Log.WriteEntry("Error checking spelling")
             My.Application.Log.WriteException(ex)
         End Try

@@ -44,9 +44,9 @@ Public Class WordTests
     End Sub
 
     <Fact>
-    Public Sub W4_CheckSpellingWithGrammarOnRunsTheGrammarCheckAndLeavesNumberFieldsAlone()
+    Public Sub W4_CheckSpellingWithGrammarOnRunsTheGrammarCheckAndLeavesNumberAndCheckBoxFieldsAlone()
         Dim office As Session = Session.Word()
-        Dim doc As Word.Document = office.Open("Amount: {FORMTEXT Text1: 12}")
+        Dim doc As Word.Document = office.Open("Amount: {FORMTEXT Text1: 12}", "Agreed: {FORMCHECKBOX Check1: }")
         doc.FormFields(0).TextInput.Type = Word.WdTextFormFieldType.wdNumberText
         doc.FormFields(0).Range.NoProofing = -1
         Assert.Equal({"Spell/Grammar Check Complete"}, office.Click("ribbon", "Check Spelling"))
