@@ -9,6 +9,10 @@ Public Class Session
     Public ReadOnly Addin As ADXAddinModule
 
     Private Sub New(ByVal progId As String, ByVal application As Object)
+        ' My.Application lives in the call context, which each test gets anew: the last test's add-in
+        ' log is left holding the log file open until it is finalized, and Mono lets no second writer in.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         Me.Application = application
         Addin = Host.Load(progId, application)
     End Sub
