@@ -5,7 +5,7 @@ Public Class ExcelTests
     End Function
 
     <Fact>
-    Public Sub E3_EditDocumentLocksThenUnlocksEveryWorksheet()
+    Public Sub EditDocumentLocksThenUnlocksEveryWorksheet()
         Dim office As Session = Session.Excel()
         Dim book As Excel.Workbook = office.Application.Workbooks.Add()
         Assert.Empty(office.Click("ribbon", "Edit Document"))
@@ -17,7 +17,7 @@ Public Class ExcelTests
     End Sub
 
     <Fact>
-    Public Sub E3_EditDocumentOnAPasswordProtectedWorkbookShowsTheErrorAndResyncsTheButtons()
+    Public Sub EditDocumentOnAPasswordProtectedWorkbookShowsTheErrorAndResyncsTheButtons()
         Dim office As Session = Session.Excel()
         Dim book As Excel.Workbook = office.Application.Workbooks.Add()
         book.Worksheets(0).Protect("secret")
@@ -29,7 +29,7 @@ Public Class ExcelTests
     End Sub
 
     <Fact>
-    Public Sub E4_ButtonsFollowTheActiveWorkbook()
+    Public Sub ButtonsFollowTheActiveWorkbook()
         Dim office As Session = Session.Excel()
         Dim ribbon As Object = office.Control("ribbon", "Edit Document")
         Dim toolbar As Object = office.Control("toolbar", "Edit Document")

@@ -8,7 +8,7 @@ Public Class LoadTests
     End Function
 
     <Fact>
-    Public Sub E2_ExcelAddinShowsItsRibbonToolbarAndImages()
+    Public Sub ExcelAddinShowsItsRibbonToolbarAndImages()
         Dim office As Session = Session.Excel()
         Assert.Equal({"BranoBex", "BranoBex", "Edit Document"}, Captions(office, "ribbon"))
         Assert.Equal({"toolbar AdxCommandBar1", "Edit Document"}, Captions(office, "toolbar"))
@@ -22,7 +22,7 @@ Public Class LoadTests
     End Sub
 
     <Fact>
-    Public Sub W2_WordAddinShowsItsRibbonToolbarAndImages()
+    Public Sub WordAddinShowsItsRibbonToolbarAndImages()
         Dim office As Session = Session.Word()
         Dim jurats() As String = {"Affidavit or other sworn or affirmed declaration", "Attorney-Principal", "Individual with oath or affirmation", "Individual without oath or affirmation", "Representative of business entity"}
         Assert.Equal({"BranoBex", "BranoBex", "Edit Document", "Check Spelling", "Insert Jurat"}.Concat(jurats), Captions(office, "ribbon"))
@@ -38,7 +38,7 @@ Public Class LoadTests
     <Theory>
     <InlineData("BraraRen.AddinModule", ADXOfficeHostApp.ohaExcel, "BraraRen")>
     <InlineData("LorlaBex.AddinModule", ADXOfficeHostApp.ohaWord, "LorlaBex")>
-    Public Sub E1_W1_RegisteringRecordsTheAddinForItsApplicationAndUnregisteringRemovesIt(ByVal progId As String, ByVal app As ADXOfficeHostApp, ByVal name As String)
+    Public Sub RegisteringRecordsTheAddinForItsApplicationAndUnregisteringRemovesIt(ByVal progId As String, ByVal app As ADXOfficeHostApp, ByVal name As String)
         Dim key As String = ADXAddinModule.AddinsKey(app) & "\" & progId
         Dim application As Object = If(app = ADXOfficeHostApp.ohaWord, CObj(New Word._Application()), New Excel._Application())
         Dim wasRegistered As Boolean = Registry.LocalMachine.OpenSubKey(key) IsNot Nothing

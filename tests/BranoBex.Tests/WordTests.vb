@@ -3,7 +3,7 @@ Public Class WordTests
     Private Const Forms As Word.WdProtectionType = Word.WdProtectionType.wdAllowOnlyFormFields
 
     <Fact>
-    Public Sub W3_EditDocumentTogglesFormFieldProtectionKeepingResults()
+    Public Sub EditDocumentTogglesFormFieldProtectionKeepingResults()
         Dim office As Session = Session.Word()
         Dim doc As Word.Document = office.Open("Name: {FORMTEXT Text1: John}")
         Assert.Empty(office.Click("ribbon", "Edit Document"))
@@ -16,7 +16,7 @@ Public Class WordTests
     End Sub
 
     <Fact>
-    Public Sub W3_EditDocumentOnAPasswordProtectedDocumentShowsTheErrorAndResyncsTheButtons()
+    Public Sub EditDocumentOnAPasswordProtectedDocumentShowsTheErrorAndResyncsTheButtons()
         Dim office As Session = Session.Word()
         Dim doc As Word.Document = office.Open("Name: {FORMTEXT Text1: John}")
         doc.Protect(Forms, True, "secret")
@@ -28,7 +28,7 @@ Public Class WordTests
     End Sub
 
     <Fact>
-    Public Sub W4_CheckSpellingProofsTheFormFieldsRepairsBrokenReferencesAndReprotects()
+    Public Sub CheckSpellingProofsTheFormFieldsRepairsBrokenReferencesAndReprotects()
         Dim office As Session = Session.Word()
         office.Application.Options.CheckGrammarWithSpelling = False
         Dim doc As Word.Document = office.Open("Name: {FORMTEXT Text1: John}", "See {REF Text1: John}, {REF Text7: Jane} and {REF Text8: Error! Reference source not found.}")
@@ -44,7 +44,7 @@ Public Class WordTests
     End Sub
 
     <Fact>
-    Public Sub W4_CheckSpellingWithGrammarOnRunsTheGrammarCheckAndLeavesNumberAndCheckBoxFieldsAlone()
+    Public Sub CheckSpellingWithGrammarOnRunsTheGrammarCheckAndLeavesNumberAndCheckBoxFieldsAlone()
         Dim office As Session = Session.Word()
         Dim doc As Word.Document = office.Open("Amount: {FORMTEXT Text1: 12}", "Agreed: {FORMCHECKBOX Check1: }")
         doc.FormFields(0).TextInput.Type = Word.WdTextFormFieldType.wdNumberText
@@ -61,7 +61,7 @@ Public Class WordTests
     <InlineData("ribbon", "Individual with oath or affirmation", "before me {FORMTEXT Text6: }, who proved to me through satisfactory evidence of identification, to wit, {FORMTEXT Text7: [Describe with specificity the means of identification.]}, to be the signer of the foregoing document, and acknowledged")>
     <InlineData("toolbar", "Individual without oath or affirmation", "to be the signer of the foregoing document in my presence.")>
     <InlineData("toolbar", "Representative of business entity", ", as {FORMTEXT Text7: [Title]} on behalf of {FORMTEXT Text8: [Name of business entity]}, {FORMTEXT Text9: [Type of business entity]}, who proved")>
-    Public Sub W5_InsertJuratAppendsTheKindsTextOnANewPageAndReprotects(ByVal where As String, ByVal caption As String, ByVal kindText As String)
+    Public Sub InsertJuratAppendsTheKindsTextOnANewPageAndReprotects(ByVal where As String, ByVal caption As String, ByVal kindText As String)
         Dim office As Session = Session.Word()
         Dim doc As Word.Document = office.Open("Signed: {FORMTEXT Text1: John}")
         doc.Protect(Forms, True)
@@ -76,7 +76,7 @@ Public Class WordTests
     End Sub
 
     <Fact>
-    Public Sub W5_ClosingTheStateDialogLeavesTheDocumentUntouched()
+    Public Sub ClosingTheStateDialogLeavesTheDocumentUntouched()
         Dim office As Session = Session.Word()
         Dim doc As Word.Document = office.Open("Signed: {FORMTEXT Text1: John}")
         Dim before As String = doc.ToString()
@@ -85,7 +85,7 @@ Public Class WordTests
     End Sub
 
     <Fact>
-    Public Sub W6_TheStateDialogPreselectsTheSavedStateAndNoChoiceKeepsIt()
+    Public Sub TheStateDialogPreselectsTheSavedStateAndNoChoiceKeepsIt()
         Dim office As Session = Session.Word()
         Dim doc As Word.Document = office.Application.Documents.Add()
         Dim preselected As New List(Of Object)
@@ -96,7 +96,7 @@ Public Class WordTests
     End Sub
 
     <Fact>
-    Public Sub W7_ButtonsFollowTheActiveDocument()
+    Public Sub ButtonsFollowTheActiveDocument()
         Dim office As Session = Session.Word()
         Dim names() As String = {"Edit Document", "Check Spelling", "Insert Jurat"}
         Dim controls() As Object = names.Select(Function(n) office.Control("ribbon", n)).Concat(names.Select(Function(n) office.Control("toolbar", n))).ToArray()
