@@ -208,7 +208,7 @@ Namespace Word
 
         ''' <summary>The text, a paragraph a line, with the fields in the notation that Open reads.</summary>
         Public Overrides Function ToString() As String
-            Return String.Concat(Items).Replace(ChrW(12), "<page break>" & vbCr).Replace(vbCr, vbLf)
+            Return String.Concat(Items).Replace(vbFormFeed, "<page break>" & vbCr).Replace(vbCr, vbLf)
         End Function
     End Class
 
@@ -304,7 +304,7 @@ Namespace Word
         End Sub
 
         Public Sub InsertBreak(ByVal Type As WdBreakType)
-            Insert(ChrW(12))
+            Insert(vbFormFeed)
         End Sub
 
         Public Sub TypeText(ByVal Text As String)
